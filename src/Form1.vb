@@ -95,6 +95,7 @@ Public Class Form1
 
         ' Initialize Delegates
         _mouseProc = New HookProc(AddressOf MouseHookCallback)
+        _keyboardProc = New HookProc(AddressOf KeyboardHookCallback)
 
         TopMost = True
 
@@ -891,6 +892,15 @@ Public Class Form1
         ' The click is always passed on, so it also reaches the window under the cursor. After
         ' StopPicking the handle here is zero; CallNextHookEx ignores this argument.
         Return CallNextHookEx(_mouseHookID, nCode, wParam, lParam)
+    End Function
+
+    Private Function KeyboardHookCallback(nCode As Integer, wParam As IntPtr, lParam As IntPtr) As IntPtr
+        ' lParam osoittaa KBDLLHOOKSTRUCT rakenteeseen, jonka ensimmäinen kenttä on vkCode.
+        If nCode >= 0 AndAlso wParam = CType(WM_KEYDOWN, IntPtr) AndAlso Marshal.ReadInt32(lParam) = VK_ESCAPE Then
+            StopPicking()
+        End If
+
+        Return CallNextHookEx(_keyboardHookID, nCode, wParam, lParam)
     End Function
 
     ''' <summary>
