@@ -539,8 +539,8 @@ Public Class Form1
                 If Not String.IsNullOrEmpty(nimi) Then
                     cmbBackColor.Text = nimi
                 Else
-                    cmbBackColor.Text = "Custom Color"
                     cmbBackColor.SelectedIndex = -1
+                    cmbBackColor.Text = "Custom Color"
                 End If
 
                 isUpdating = False
@@ -569,8 +569,8 @@ Public Class Form1
                 If Not String.IsNullOrEmpty(nimi) Then
                     cmbForeColor.Text = nimi
                 Else
-                    cmbForeColor.Text = "Custom Color"
                     cmbForeColor.SelectedIndex = -1
+                    cmbForeColor.Text = "Custom Color"
                 End If
 
                 isUpdating = False
@@ -692,16 +692,16 @@ Public Class Form1
         If bgName <> "" Then
             cmbBackColor.Text = bgName
         Else
-            cmbBackColor.Text = "Custom"
             cmbBackColor.SelectedIndex = -1
+            cmbBackColor.Text = "Custom"
         End If
 
         Dim fgName As String = EtsiVarinNimi(tkbFgR.Value, tkbFgG.Value, tkbFgB.Value)
         If fgName <> "" Then
             cmbForeColor.Text = fgName
         Else
-            cmbForeColor.Text = "Custom"
             cmbForeColor.SelectedIndex = -1
+            cmbForeColor.Text = "Custom"
         End If
         isUpdating = False
 
