@@ -224,6 +224,7 @@ Public Class Form1
                 End If
             End If
         Next
+        installedFonts.Dispose()
 
         If Not cmbFontStyles.Items.Contains("Bold") Then cmbFontStyles.Items.Add("Bold")
         If Not cmbFontStyles.Items.Contains("Italic") Then cmbFontStyles.Items.Add("Italic")
