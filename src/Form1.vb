@@ -400,7 +400,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub txtBgGR_TextChanged(sender As Object, e As EventArgs) Handles txtBgG.TextChanged
+    Private Sub txtBgG_TextChanged(sender As Object, e As EventArgs) Handles txtBgG.TextChanged
         Dim arvo As Integer
         If Integer.TryParse(txtBgG.Text, arvo) Then
             If arvo >= 0 AndAlso arvo <= 255 Then
@@ -422,7 +422,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub txtBgGB_TextChanged(sender As Object, e As EventArgs) Handles txtBgB.TextChanged
+    Private Sub txtBgB_TextChanged(sender As Object, e As EventArgs) Handles txtBgB.TextChanged
         Dim arvo As Integer
         If Integer.TryParse(txtBgB.Text, arvo) Then
             If arvo >= 0 AndAlso arvo <= 255 Then
@@ -487,7 +487,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub txtFgGB_TextChanged(sender As Object, e As EventArgs) Handles txtFgB.TextChanged
+    Private Sub txtFgB_TextChanged(sender As Object, e As EventArgs) Handles txtFgB.TextChanged
         Dim arvo As Integer
         If Integer.TryParse(txtFgB.Text, arvo) Then
             If arvo >= 0 AndAlso arvo <= 255 Then
